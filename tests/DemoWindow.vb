@@ -30,6 +30,11 @@ Public Class DemoWindow
         Return Click("OpenDogButton")
     End Function
 
+    'the last line of a result, where the crypt buttons show their result bytes
+    Public Shared Function LastLine(ByVal result As String) As String
+        Return result.Substring(result.LastIndexOf(ControlChars.Lf) + 1)
+    End Function
+
     Public Shared Function ErrorText(ByVal code As Integer) As String
         Return "Error Code is: 0x" & Hex(code)
     End Function

@@ -11,6 +11,7 @@ Public Class GrandDogClass
     Public Const RC_ERR_WRONG_PASSWORD As Integer = &HE004
     Public Const RC_ERR_PASSWORD_LOCKED As Integer = &HE005
     Public Const RC_ERR_PASSWORD_NOT_VERIFIED As Integer = &HE006
+    Public Const RC_ERR_BUFFER_TOO_SMALL As Integer = &HE007
 
     'factory state: serial number, product name and password are the texts Form1 shows at start
     Private Const FactorySerialNumber As Integer = 10000
@@ -32,6 +33,11 @@ Public Class GrandDogClass
     Private Const PasswordUser As Byte = 1
     Private Const PasswordDeveloper As Byte = 2
 
+    'key types, and the length of either key
+    Private Const KeyAes As Byte = 1
+    Private Const KeySign As Byte = 2
+    Private Const KeyLength As Integer = 16
+
     Private errorCode As Integer
     Private nextHandle As Integer = 1
     'the open handles, each with the password types verified on it
@@ -40,6 +46,8 @@ Public Class GrandDogClass
     Private ReadOnly passwords() As String = {Nothing, FactoryPassword, FactoryPassword}
     Private ReadOnly triesLeft() As Byte = {0, VerifyTries, VerifyTries}
     Private productCurrentNo As Integer = 0
+    Private ReadOnly aesKey(KeyLength - 1) As Byte
+    Private ReadOnly signKey(KeyLength - 1) As Byte
 
     Public ReadOnly Property LastError() As Integer
         Get
@@ -114,27 +122,47 @@ Public Class GrandDogClass
     End Sub
 
     Public Sub SetKey(ByVal handle As Integer, ByVal keyType As Byte, ByVal key() As Byte, ByVal length As Integer)
-        Report(RC_ERR_NOT_SUPPORTED)
+        If Not IsOpen(handle) Then Return
+        If (keyType <> KeyAes AndAlso keyType <> KeySign) OrElse length <> KeyLength OrElse key.Length < KeyLength Then
+            Report(RC_ERR_INVALID_PARAMETER)
+        Else
+            Array.Copy(key, If(keyType = KeyAes, aesKey, signKey), KeyLength)
+        End If
     End Sub
 
     Public Sub EncryptData(ByVal handle As Integer, ByVal source() As Byte, ByRef sourceLength As Integer, ByVal dest() As Byte, ByRef destLength As Integer)
-        Report(RC_ERR_NOT_SUPPORTED)
+        Transform(handle, True, source, sourceLength, dest, destLength)
     End Sub
 
     Public Sub DecryptData(ByVal handle As Integer, ByVal source() As Byte, ByRef sourceLength As Integer, ByVal dest() As Byte, ByRef destLength As Integer)
-        Report(RC_ERR_NOT_SUPPORTED)
+        Transform(handle, False, source, sourceLength, dest, destLength)
     End Sub
 
     Public Sub SignData(ByVal handle As Integer, ByVal source() As Byte, ByRef sourceLength As Integer, ByVal sign() As Byte, ByRef signLength As Integer)
-        Report(RC_ERR_NOT_SUPPORTED)
+        Dim mac() As Byte = Hmac(handle, source, sourceLength)
+        If mac Is Nothing Then Return
+        If sign.Length < mac.Length Then
+            Report(RC_ERR_BUFFER_TOO_SMALL)
+        Else
+            mac.CopyTo(sign, 0)
+            signLength = mac.Length
+        End If
     End Sub
 
     Public Sub ConvertData(ByVal handle As Integer, ByVal data() As Byte, ByRef length As Integer, ByRef result As Integer)
-        Report(RC_ERR_NOT_SUPPORTED)
+        Dim mac() As Byte = Hmac(handle, data, length)
+        If mac IsNot Nothing Then result = BitConverter.ToInt32(mac, 0)
     End Sub
 
     Public Sub GetRandom(ByVal handle As Integer, ByVal data() As Byte, ByRef length As Integer)
-        Report(RC_ERR_NOT_SUPPORTED)
+        If Not IsOpen(handle) Then Return
+        If length < 0 OrElse length > data.Length Then
+            Report(RC_ERR_INVALID_PARAMETER)
+            Return
+        End If
+        Using generator As RandomNumberGenerator = RandomNumberGenerator.Create()
+            generator.GetBytes(data, 0, length)
+        End Using
     End Sub
 
     Public Sub CreateDir(ByVal handle As Integer, ByVal dirID As Integer, ByVal attribute As Integer)
@@ -186,6 +214,36 @@ Public Class GrandDogClass
     Public Sub Upgrade(ByVal handle As Integer, ByVal path As String)
         Report(RC_ERR_NOT_SUPPORTED)
     End Sub
+
+    'AES-128 in ECB mode, no padding, with the AES key, from source into dest
+    Private Sub Transform(ByVal handle As Integer, ByVal encrypt As Boolean, ByVal source() As Byte, ByRef sourceLength As Integer, ByVal dest() As Byte, ByRef destLength As Integer)
+        If Not IsOpen(handle) Then Return
+        If sourceLength < 0 OrElse sourceLength Mod 16 <> 0 OrElse sourceLength > source.Length OrElse sourceLength > dest.Length Then
+            Report(RC_ERR_INVALID_PARAMETER)
+            Return
+        End If
+        Using cipher As Aes = Aes.Create()
+            cipher.Mode = CipherMode.ECB
+            cipher.Padding = PaddingMode.None
+            cipher.Key = aesKey
+            Using transformer As ICryptoTransform = If(encrypt, cipher.CreateEncryptor(), cipher.CreateDecryptor())
+                transformer.TransformFinalBlock(source, 0, sourceLength).CopyTo(dest, 0)
+            End Using
+        End Using
+        destLength = sourceLength
+    End Sub
+
+    'the HMAC-MD5 of the first length bytes of data, keyed with the sign key; Nothing where the call fails
+    Private Function Hmac(ByVal handle As Integer, ByVal data() As Byte, ByVal length As Integer) As Byte()
+        If Not IsOpen(handle) Then Return Nothing
+        If length < 0 OrElse length > data.Length Then
+            Report(RC_ERR_INVALID_PARAMETER)
+            Return Nothing
+        End If
+        Using mac As New HMACMD5(signKey)
+            Return mac.ComputeHash(data, 0, length)
+        End Using
+    End Function
 
     'sets LastError, and tells whether it is success
     Private Function Report(ByVal code As Integer) As Boolean
