@@ -1,41 +1,35 @@
 Public Class DogAndPasswordTests
-    Implements IDisposable
-
-    Private ReadOnly Window As New DemoWindow()
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Window.Dispose()
-    End Sub
+    Inherits WindowTests
 
     <Fact>
     Public Sub OpenDog_WithTheStartValues_Succeeds()
-        Assert.Equal("Open Dog succeeded!", Window.OpenDog())
+        Assert.Equal("Open Dog succeeded!", OpenDog())
     End Sub
 
     <Fact>
     Public Sub OpenDog_ChecksSerialNumberAndProductName()
-        Window.Fill("SerialNumberText", "abc")
-        Assert.Equal("Please enter an integer serial number!", Window.OpenDog())
-        Window.Fill("SerialNumberText", "10000")
-        Window.Fill("ProductNameText", "")
-        Assert.Equal("Please input product name!", Window.OpenDog())
+        Fill("SerialNumberText", "abc")
+        Assert.Equal("Please enter an integer serial number!", OpenDog())
+        Fill("SerialNumberText", "10000")
+        Fill("ProductNameText", "")
+        Assert.Equal("Please input product name!", OpenDog())
     End Sub
 
     <Fact>
     Public Sub OpenDog_FindsNoDogForAnotherSerialOrTheNetwork()
-        Window.Fill("SerialNumberText", "10001")
-        Dim result As String = Window.OpenDog()
+        Fill("SerialNumberText", "10001")
+        Dim result As String = OpenDog()
         Assert.StartsWith("Open Dog failed!", result)
-        Assert.Contains(DemoWindow.ErrorText(GrandDogClass.RC_ERR_DOG_NOT_FOUND), result)
-        Window.Fill("SerialNumberText", "10000")
-        Window.SelectOpenFlag(3)
-        Assert.Contains(DemoWindow.ErrorText(GrandDogClass.RC_ERR_DOG_NOT_FOUND), Window.OpenDog())
+        Assert.Contains(ErrorText(GrandDogClass.RC_ERR_DOG_NOT_FOUND), result)
+        Fill("SerialNumberText", "10000")
+        SelectOpenFlag(3)
+        Assert.Contains(ErrorText(GrandDogClass.RC_ERR_DOG_NOT_FOUND), OpenDog())
     End Sub
 
     <Fact>
     Public Sub GetDogInfo_ShowsNumberTypeAndModel()
-        Window.OpenDog()
-        Dim result As String = Window.Click("GetDogInfoButton")
+        OpenDog()
+        Dim result As String = Click("GetDogInfoButton")
         Assert.StartsWith("Get Dog information succeeded!", result)
         Assert.Contains("The Dog current number is: 1", result)
         Assert.Contains("The Dog type is STAND-ALONE.", result)
@@ -44,58 +38,58 @@ Public Class DogAndPasswordTests
 
     <Fact>
     Public Sub GetProductCurrentNo_ShowsZero()
-        Window.OpenDog()
-        Assert.EndsWith("The product current number is: 0", Window.Click("GetProductCurrentNoButton"))
+        OpenDog()
+        Assert.EndsWith("The product current number is: 0", Click("GetProductCurrentNoButton"))
     End Sub
 
     <Fact>
     Public Sub CheckDog_FailsAfterCloseDog()
-        Assert.Contains(DemoWindow.ErrorText(GrandDogClass.RC_ERR_INVALID_HANDLE), Window.Click("CheckDogButton"))
-        Window.OpenDog()
-        Assert.Equal("Check Dog succeeded!", Window.Click("CheckDogButton"))
-        Assert.Equal("Close Dog succeeded!", Window.Click("CloseDogButton"))
-        Assert.Contains(DemoWindow.ErrorText(GrandDogClass.RC_ERR_INVALID_HANDLE), Window.Click("CheckDogButton"))
+        Assert.Contains(ErrorText(GrandDogClass.RC_ERR_INVALID_HANDLE), Click("CheckDogButton"))
+        OpenDog()
+        Assert.Equal("Check Dog succeeded!", Click("CheckDogButton"))
+        Assert.Equal("Close Dog succeeded!", Click("CloseDogButton"))
+        Assert.Contains(ErrorText(GrandDogClass.RC_ERR_INVALID_HANDLE), Click("CheckDogButton"))
     End Sub
 
     <Fact>
     Public Sub VerifyPassword_WithTheStartPassword_Succeeds()
-        Window.OpenDog()
-        Assert.Equal("Verify User Password succeeded!", Window.Click("VerifyPasswordButton"))
+        OpenDog()
+        Assert.Equal("Verify User Password succeeded!", Click("VerifyPasswordButton"))
     End Sub
 
     <Fact>
     Public Sub VerifyPassword_CountsWrongTriesDownToTheLock()
-        Window.OpenDog()
-        Window.Fill("PasswordText", "wrong")
-        Dim result As String = Window.Click("VerifyPasswordButton")
-        Assert.Contains(DemoWindow.ErrorText(GrandDogClass.RC_ERR_WRONG_PASSWORD), result)
+        OpenDog()
+        Fill("PasswordText", "wrong")
+        Dim result As String = Click("VerifyPasswordButton")
+        Assert.Contains(ErrorText(GrandDogClass.RC_ERR_WRONG_PASSWORD), result)
         Assert.EndsWith("The left verify count is:14", result)
         For i As Integer = 1 To 14
-            Window.Click("VerifyPasswordButton")
+            Click("VerifyPasswordButton")
         Next
-        Window.Fill("PasswordText", "12345678")
-        result = Window.Click("VerifyPasswordButton")
-        Assert.Contains(DemoWindow.ErrorText(GrandDogClass.RC_ERR_PASSWORD_LOCKED), result)
+        Fill("PasswordText", "12345678")
+        result = Click("VerifyPasswordButton")
+        Assert.Contains(ErrorText(GrandDogClass.RC_ERR_PASSWORD_LOCKED), result)
         Assert.EndsWith("The left verify count is:0", result)
     End Sub
 
     <Fact>
     Public Sub ChangePassword_NeedsVerifyPasswordOnTheOpenHandle()
-        Window.OpenDog()
-        Window.Click("DeveloperRadioButton")
-        Dim result As String = Window.Click("ChangePasswordButton")
+        OpenDog()
+        Click("DeveloperRadioButton")
+        Dim result As String = Click("ChangePasswordButton")
         Assert.StartsWith("Change Deveoper Password failed!", result)
-        Assert.Contains(DemoWindow.ErrorText(GrandDogClass.RC_ERR_PASSWORD_NOT_VERIFIED), result)
-        Window.Click("VerifyPasswordButton")
-        Window.Fill("PasswordText", "new pass")
-        Assert.Equal("Change Deveoper Password succeeded!", Window.Click("ChangePasswordButton"))
-        Assert.Equal("Verify Developer Password succeeded!", Window.Click("VerifyPasswordButton"))
-        Window.Click("UserRadioButton")
-        Assert.StartsWith("Verify User Password failed!", Window.Click("VerifyPasswordButton"))
-        Window.Click("CloseDogButton")
-        Window.OpenDog()
-        Window.Click("DeveloperRadioButton")
-        Assert.Contains(DemoWindow.ErrorText(GrandDogClass.RC_ERR_PASSWORD_NOT_VERIFIED), Window.Click("ChangePasswordButton"))
+        Assert.Contains(ErrorText(GrandDogClass.RC_ERR_PASSWORD_NOT_VERIFIED), result)
+        Click("VerifyPasswordButton")
+        Fill("PasswordText", "new pass")
+        Assert.Equal("Change Deveoper Password succeeded!", Click("ChangePasswordButton"))
+        Assert.Equal("Verify Developer Password succeeded!", Click("VerifyPasswordButton"))
+        Click("UserRadioButton")
+        Assert.StartsWith("Verify User Password failed!", Click("VerifyPasswordButton"))
+        Click("CloseDogButton")
+        OpenDog()
+        Click("DeveloperRadioButton")
+        Assert.Contains(ErrorText(GrandDogClass.RC_ERR_PASSWORD_NOT_VERIFIED), Click("ChangePasswordButton"))
     End Sub
 
 End Class
