@@ -78,12 +78,7 @@ Public Class Form1
         ResultBox.ResetText()
 
         'check the serial number
-        If IsNumeric(SerialNumberText.Text) Then
-            ' IsNumeric also passes decimals and exponents. CType then rounds to even, so 2.5
-            ' becomes 2, and values above 2147483647 throw OverflowException instead of reaching
-            ' the message below.
-            iSerialNumber = CType(SerialNumberText.Text, Integer)
-        Else
+        If Not Integer.TryParse(SerialNumberText.Text, iSerialNumber) Then
             ResultBox.AppendText("Please enter an integer serial number!")
             Exit Sub
         End If
@@ -532,9 +527,7 @@ Public Class Form1
         ResultBox.ResetText()
 
         'check the DirID
-        If IsNumeric(DirIDText.Text) Then
-            iDirID = CType(DirIDText.Text, Integer)
-        Else
+        If Not Integer.TryParse(DirIDText.Text, iDirID) Then
             ResultBox.AppendText("Please enter an integer DirID!")
             Exit Sub
         End If
@@ -567,17 +560,13 @@ Public Class Form1
         ResultBox.ResetText()
 
         'check the DirID
-        If IsNumeric(DirIDText.Text) Then
-            iDirID = CType(DirIDText.Text, Integer)
-        Else
+        If Not Integer.TryParse(DirIDText.Text, iDirID) Then
             ResultBox.AppendText("Please enter an integer DirID!")
             Exit Sub
         End If
 
         'check the FileID
-        If IsNumeric(FileIDText.Text) Then
-            iFileID = CType(FileIDText.Text, Integer)
-        Else
+        If Not Integer.TryParse(FileIDText.Text, iFileID) Then
             ResultBox.AppendText("Please enter an integer FileID!")
             Exit Sub
         End If
@@ -614,17 +603,13 @@ Public Class Form1
         ResultBox.ResetText()
 
         'check the DirID
-        If IsNumeric(DirIDText.Text) Then
-            iDirID = CType(DirIDText.Text, Integer)
-        Else
+        If Not Integer.TryParse(DirIDText.Text, iDirID) Then
             ResultBox.AppendText("Please enter an integer DirID!")
             Exit Sub
         End If
 
         'check the FileID
-        If IsNumeric(FileIDText.Text) Then
-            iFileID = CType(FileIDText.Text, Integer)
-        Else
+        If Not Integer.TryParse(FileIDText.Text, iFileID) Then
             ResultBox.AppendText("Please enter an integer FileID!")
             Exit Sub
         End If
@@ -670,17 +655,13 @@ Public Class Form1
         ResultBox.ResetText()
 
         'check the DirID
-        If IsNumeric(DirIDText.Text) Then
-            iDirID = CType(DirIDText.Text, Integer)
-        Else
+        If Not Integer.TryParse(DirIDText.Text, iDirID) Then
             ResultBox.AppendText("Please enter an integer DirID!")
             Exit Sub
         End If
 
         'check the FileID
-        If IsNumeric(FileIDText.Text) Then
-            iFileID = CType(FileIDText.Text, Integer)
-        Else
+        If Not Integer.TryParse(FileIDText.Text, iFileID) Then
             ResultBox.AppendText("Please enter an integer FileID!")
             Exit Sub
         End If
@@ -719,17 +700,13 @@ Public Class Form1
         ResultBox.ResetText()
 
         'check the DirID
-        If IsNumeric(DirIDText.Text) Then
-            iDirID = CType(DirIDText.Text, Integer)
-        Else
+        If Not Integer.TryParse(DirIDText.Text, iDirID) Then
             ResultBox.AppendText("Please enter an integer DirID!")
             Exit Sub
         End If
 
         'check the FileID
-        If IsNumeric(FileIDText.Text) Then
-            iFileID = CType(FileIDText.Text, Integer)
-        Else
+        If Not Integer.TryParse(FileIDText.Text, iFileID) Then
             ResultBox.AppendText("Please enter an integer FileID!")
             Exit Sub
         End If
@@ -759,9 +736,7 @@ Public Class Form1
         ResultBox.ResetText()
 
         'check the DirID
-        If IsNumeric(DirIDText.Text) Then
-            iDirID = CType(DirIDText.Text, Integer)
-        Else
+        If Not Integer.TryParse(DirIDText.Text, iDirID) Then
             ResultBox.AppendText("Please enter an integer DirID!")
             Exit Sub
         End If
@@ -832,9 +807,7 @@ Public Class Form1
         ResultBox.ResetText()
 
         'check the DirID
-        If IsNumeric(DirIDText.Text) Then
-            iDirID = CType(DirIDText.Text, Integer)
-        Else
+        If Not Integer.TryParse(DirIDText.Text, iDirID) Then
             ResultBox.AppendText("Please enter an integer DirID!")
             Exit Sub
         End If
@@ -875,17 +848,13 @@ Public Class Form1
         ResultBox.ResetText()
 
         'check the DirID
-        If IsNumeric(DirIDText.Text) Then
-            iDirID = CType(DirIDText.Text, Integer)
-        Else
+        If Not Integer.TryParse(DirIDText.Text, iDirID) Then
             ResultBox.AppendText("Please enter an integer DirID!")
             Exit Sub
         End If
 
         'check the FileID
-        If IsNumeric(FileIDText.Text) Then
-            iFileID = CType(FileIDText.Text, Integer)
-        Else
+        If Not Integer.TryParse(FileIDText.Text, iFileID) Then
             ResultBox.AppendText("Please enter an integer FileID!")
             Exit Sub
         End If
