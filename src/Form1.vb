@@ -860,7 +860,7 @@ Public Class Form1
         End If
 
         'Initialize input data
-        For i = 0 To CType(iInputDataLength - 1, Integer)
+        For i = 0 To iInputDataLength - 1
             ' Every input byte is set to 0 before ExecuteFile runs.
             bInputData(i) = 0
         Next
@@ -876,13 +876,13 @@ Public Class Form1
             ResultBox.AppendText(ControlChars.CrLf)
             ResultBox.AppendText("The Input Data is:")
             ResultBox.AppendText(ControlChars.CrLf)
-            For i = 0 To CType(iInputDataLength - 1, Integer)
+            For i = 0 To iInputDataLength - 1
                 ResultBox.AppendText(" 0x" & Hex(bInputData(i)))
             Next i
             ResultBox.AppendText(ControlChars.CrLf)
             ResultBox.AppendText("The Output Data is:")
             ResultBox.AppendText(ControlChars.CrLf)
-            For i = 0 To CType(iOutputDataLength - 1, Integer)
+            For i = 0 To iOutputDataLength - 1
                 ResultBox.AppendText(" 0x" & Hex(bOutputData(i)))
             Next i
         Else
