@@ -960,11 +960,9 @@ Public Class Form1
         Dialog.FilterIndex = 2
         Dialog.RestoreDirectory = True
 
-        Dim s As String
         If Dialog.ShowDialog() = DialogResult.OK Then
-            s = Dialog.FileName
             ' Only fills in the text box. Nothing is sent to the dog until Upgrade is clicked.
-            FilePathText.Text = s
+            FilePathText.Text = Dialog.FileName
         End If
     End Sub
 
